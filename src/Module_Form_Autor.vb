@@ -1,4 +1,4 @@
-Module Module_Form_Autor
+Public Module Module_Form_Autor
     ''' <summary>
     ''' Default licence details for demo use, held in public module fields.
     ''' </summary>

@@ -1,4 +1,4 @@
-Module Module_Form_Drukuj
+Public Module Module_Form_Drukuj
 
     ''' <summary>
     ''' _ReportSource is relative to the application folder. Each item of _Parametry holds a

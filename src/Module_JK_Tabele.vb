@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Imports System.Data.OleDb
 
 
-Module Module_JK_Tabele
+Public Module Module_JK_Tabele
     Public _Button_Aktualizacji
     Public _Wspolpraca_Z_Optima As Boolean = True
     Public _Sprawdzac_Wersje As Boolean = True
@@ -21,6 +21,8 @@ Module Module_JK_Tabele
     Public pom_shema As String = "CDN"
     Public Tabela_WykonajPolecenie_Baza_Command As SqlCommand
     Public Tabela_WykonajPolecenie_Konfiguracja_Command As SqlCommand
+    ' Extra parameter pairs (name, default) shown in Form_Log_Serwer; Nothing until filled.
+    Public DGV_Par_Dodatkowe As System.Collections.ArrayList
 
 #Region "Select_SQL"
     Public Function Tabela_Select_DBFIV(ByVal _select As String, ByVal _from As String, ByVal _where As String, ByVal _sort As String, ByVal _strPath As String) As DataTable
