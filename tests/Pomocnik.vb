@@ -4,7 +4,8 @@ Imports System.Threading
 
 ''' <summary>
 ''' Answers the modal windows the library opens while a test runs: notes each one (a message's
-''' title and text) and closes it, or hands it to Akcja, which may fill it in and press its buttons.
+''' title and text) and closes it (Zamknij), or hands it to Akcja, which may fill it in and press
+''' its buttons.
 ''' </summary>
 Public Class Okna
     Implements IDisposable
@@ -32,14 +33,15 @@ Public Class Okna
             End If
             ' Run outside the tick, so a window the answer opens is answered by a later tick.
             Dim Tu As Form = Okno
-            Okno.BeginInvoke(New MethodInvoker(Sub()
-                                                   If Akcja IsNot Nothing AndAlso Not TypeOf Tu Is Form_Komunikat Then
-                                                       Akcja(Tu)
-                                                   Else
-                                                       Tu.DialogResult = If(TypeOf Tu Is Form_Komunikat, Wynik, DialogResult.Cancel)
-                                                   End If
-                                               End Sub))
+            Okno.BeginInvoke(New MethodInvoker(Sub() If Akcja Is Nothing Then Zamknij(Tu) Else Akcja(Tu)))
         Next
+    End Sub
+
+    ''' <summary>
+    ''' A message gets the test's answer; any other window is cancelled.
+    ''' </summary>
+    Public Sub Zamknij(ByVal _Okno As Form)
+        _Okno.DialogResult = If(TypeOf _Okno Is Form_Komunikat, Wynik, DialogResult.Cancel)
     End Sub
 
     Public Function Tekst() As String
@@ -66,10 +68,10 @@ Public MustInherit Class Test_Bazowy
     End Sub
 
     ''' <summary>
-    ''' Lets the windows work until the condition holds, for at most ten seconds.
+    ''' Lets the windows work until the condition holds, for at most the given seconds.
     ''' </summary>
-    Protected Shared Function Czekaj(ByVal _Warunek As Func(Of Boolean)) As Boolean
-        Dim Koniec As Date = Now.AddSeconds(10)
+    Protected Shared Function Czekaj(ByVal _Warunek As Func(Of Boolean), Optional ByVal _Sekund As Integer = 10) As Boolean
+        Dim Koniec As Date = Now.AddSeconds(_Sekund)
         While Not _Warunek() And Now < Koniec
             Application.DoEvents()
             Thread.Sleep(20)
