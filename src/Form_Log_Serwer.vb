@@ -126,7 +126,11 @@ Public Class Form_Log_Serwer
             Dim Par(1) As String ' Zapisz nowy do tmp
             Par(0) = "NIP"
             Par(1) = "wprowadź NIP firmy"
-            DGV_Par_Dodatkowe.Add(Par)
+            Dim Jest_NIP As Boolean = False
+            For Each Para In DGV_Par_Dodatkowe
+                If Para(0) = "NIP" Then Jest_NIP = True
+            Next
+            If Not Jest_NIP Then DGV_Par_Dodatkowe.Add(Par)
         End If
         #End Region
 

@@ -24,19 +24,19 @@ Public Class JK_StatusBar
     End Sub
 
     Private Sub TSMI_PL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSMI_PL.Click
-
+        JK_Jezyk_Interfejsu_Ustaw(JK_Jezyk_Interfejsu_Enum.PL)
     End Sub
 
     Private Sub TSMI_DE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSMI_DE.Click
-
+        JK_Jezyk_Interfejsu_Ustaw(JK_Jezyk_Interfejsu_Enum.DE)
     End Sub
 
     Private Sub TSMI_EN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSMI_EN.Click
-
+        JK_Jezyk_Interfejsu_Ustaw(JK_Jezyk_Interfejsu_Enum.US)
     End Sub
 
     Private Sub TSMI_RU_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSMI_RU.Click
-
+        JK_Jezyk_Interfejsu_Ustaw(JK_Jezyk_Interfejsu_Enum.RU)
     End Sub
 
     Private Sub TSB_Pomoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSB_Pomoc.Click

@@ -20,7 +20,7 @@ Public Module Module_JK_Update
         If Tabelka.Rows.Count > 0 Then
             If Tabelka.Rows(0).Item("JK_Nakladki_Wersja") > My.Application.Info.Version.ToString Then
                 Dim Wynik As DialogResult
-                Wynik = Komunikat("Czerwone", "ICO_Uwaga", "Uwaga!", "Używasz starej wersji nakładki (" & My.Application.Info.Version.ToString & ")!||Powino się używać nakładki w wersji " & Tabelka.Rows(0).Item("JK_Nakladki_Wersja") & "||Czy chcesz pobrać aktualizację?", "Tak", "ICO_OK", "Nie", "ICO_ZAMKNIJ")
+                Wynik = Komunikat("Czerwone", "ICO_Uwaga", "Uwaga!", "Używasz starej wersji nakładki (" & My.Application.Info.Version.ToString & ")!||Powino się używać nakładki w wersji " & Tabelka.Rows(0).Item("JK_Nakladki_Wersja") & "||Czy chcesz pobrać aktualizację?", "Tak", "ICO_OK", "Nie", "ICO_Zamknij")
                 If Wynik = Windows.Forms.DialogResult.OK Then
                     JK_Update_Start(False, Nothing)
                     Komunikat("Czerwone", "ICO_Uwaga", "Uwaga!", "Po pobraniu zainstaluj nową wersję!", "", "ICO_OK", "", "")

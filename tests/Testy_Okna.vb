@@ -104,4 +104,22 @@ Public Class Testy_Okna
             Assert.Contains("Protected Overrides Sub TSMI_Opcje_Call", Odp.Teksty(1))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub Jezyk_wybrany_z_menu_czyta_nastepne_okno()
+        Using Okno As New Okno_Hosta
+            Okno.TSMI_DE.Visible = True
+            Okno.TSMI_DE.PerformClick()
+        End Using
+        Using Okno As New Form_Pusta
+            Assert.Equal("DE", Rejestr_Odczytaj("Jezyk_Interfejsu"))
+        End Using
+        Using Pasek As New JK_StatusBar
+            Pasek.TSMI_EN.Visible = True
+            Pasek.TSMI_EN.PerformClick()
+        End Using
+        Using Okno As New Form_Pusta
+            Assert.Equal("US", Rejestr_Odczytaj("Jezyk_Interfejsu"))
+        End Using
+    End Sub
 End Class

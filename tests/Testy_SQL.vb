@@ -175,8 +175,14 @@ Public Class Testy_SQL
         Assert.True(Sprawdz_Wersje())
         Assert.Equal(My.Application.Info.Version.ToString, Tabela_WykonajPolecenie_Scalar("SELECT JK_Nakladki_Wersja FROM CDN.JK_Nakladki", False))
         Tabela_WykonajPolecenie("UPDATE CDN.JK_Nakladki SET JK_Nakladki_Wersja = '99.0.0.0'", False)
+        Dim Ikona_Nie As Image = Nothing
         Using Odp As New Okna(DialogResult.Cancel)
+            Odp.Akcja = Sub(f)
+                            Ikona_Nie = CType(f, Form_Komunikat).Cancel_Button.Image
+                            Odp.Zamknij(f)
+                        End Sub
             Assert.False(Sprawdz_Wersje())
+            Assert.NotNull(Ikona_Nie)
             Assert.StartsWith("Uwaga!|Używasz starej wersji nakładki (" & My.Application.Info.Version.ToString & ")!", Odp.Tekst())
         End Using
         Assert.Equal("99.0.0.0", Tabela_WykonajPolecenie_Scalar("SELECT JK_Nakladki_Wersja FROM CDN.JK_Nakladki", False))

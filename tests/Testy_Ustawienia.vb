@@ -44,4 +44,15 @@ Public Class Testy_Ustawienia
         End Using
         Assert.False(_Wspolpraca_Z_Optima)
     End Sub
+
+    <Fact>
+    Public Sub Ustawienia_otwarte_dwa_razy_pokazuja_jeden_wiersz_NIP()
+        _Czy_Jest_SQL = False
+        For i As Integer = 1 To 2
+            Using Okno As New Form_Log_Serwer
+                Okno.Show()
+                Assert.Equal({"NIP"}, Siatka(Okno).Rows.Cast(Of DataGridViewRow).Select(Function(w) w.Cells(0).Value))
+            End Using
+        Next
+    End Sub
 End Class
