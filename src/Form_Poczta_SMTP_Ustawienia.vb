@@ -10,8 +10,8 @@ Public Class Form_Poczta_SMTP_Ustawienia
         AddHandler Button_Zamknij.MouseEnter, AddressOf JK_MouseEnter
         AddHandler Button_Zamknij.MouseLeave, AddressOf JK_MouseLeave
 
-        Rejestr_CzyJest_DopiszJakNieMa("SMTP_Wylaczone", "True")
-        CheckBox_Wylaczone.Checked = Rejestr_Odczytaj("SMTP_Wylaczone") = "True"
+        ' As in JK_Wyslij_PoczteSMTP, SMTP is off until saved otherwise.
+        CheckBox_Wylaczone.Checked = If(Rejestr_Odczytaj("SMTP_Wylaczone"), "True") = "True"
         If Rejestr_Czy_jest("SMTP_eMail") Then TextBox_eMail.Text = Rejestr_Odczytaj("SMTP_eMail")
         If Rejestr_Czy_jest("SMTP_Host") Then TextBox_Host.Text = Rejestr_Odczytaj("SMTP_Host")
         If Rejestr_Czy_jest("SMTP_port") Then TextBox_Port.Text = Rejestr_Odczytaj("SMTP_port") Else TextBox_Port.Text = "25"

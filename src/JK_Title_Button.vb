@@ -31,7 +31,7 @@ Public Module Module_JK_Title_Button
     ''' coordinates in LParam) lies in its slot.
     ''' </summary>
     Public Function JK_TitleBarButton_Button_Click(ByVal _Button As JK_Title_Button, ByVal _Message As System.Windows.Forms.Message) As Boolean
-        If _Button._Button_Nr = 0 Or IsNothing(_Button._Wolajacy) Then Return False
+        If _Button._Button_Nr = 0 Then Return False
         Dim Punkt As New System.Drawing.Point(_Message.LParam.ToInt32)
         Punkt.Offset(-_Button._Wolajacy.Left, -_Button._Wolajacy.Top)
         Return JK_TitleBarButton_Miejsce(_Button).Contains(Punkt)
