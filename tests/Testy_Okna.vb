@@ -60,6 +60,16 @@ Public Class Testy_Okna
             Okno.Wyslij(WM_NCLBUTTONUP, Okno.Srodek_Przycisku(5))
             Assert.Single(Otwarte(Of Form_Pomoc))
             Otwarte(Of Form_Pomoc).Single().Close()
+            ' The update check reads the version file from a local folder; the mail button opens no window.
+            IO.File.WriteAllText(IO.Path.Combine(Folder, Nazwa & ".txt"), "0.0.0.1")
+            Rejestr_Zapisz("Serwer_Rodzaj_Aktualizacji", True)
+            Rejestr_Zapisz("Serwer_Lokalny", Folder & "/")
+            Okno.Wyslij(WM_NCLBUTTONUP, Okno.Srodek_Przycisku(2))
+            Dim Status = Otwarte(Of Form_Status).Last(Function(f) f.Visible)
+            Assert.True(Czekaj(Function() Status.DGV_Status.RowCount = 3))
+            Assert.Equal("Posiadasz aktualną wersję!", Status.DGV_Status.Rows(2).Cells(0).Value)
+            Status.Close()
+            Okno.Wyslij(WM_NCLBUTTONUP, Okno.Srodek_Przycisku(3))
             ' A slot whose button is off, and a point off every slot, open nothing.
             Okno._TitleButton_Autor._Button_Nr = _TitleButton_Enum.Off
             Okno.Wyslij(WM_NCLBUTTONUP, Okno.Srodek_Przycisku(1))
