@@ -37,12 +37,21 @@ Public Module Module_JK_Title_Button
         Return JK_TitleBarButton_Miejsce(_Button).Contains(Punkt)
     End Function
 
+    Private Declare Function GetWindowDC Lib "user32" (ByVal hWnd As IntPtr) As IntPtr
+    Private Declare Function ReleaseDC Lib "user32" (ByVal hWnd As IntPtr, ByVal hDC As IntPtr) As Integer
+
     ''' <summary>
-    ''' Drawing on the caption needs the window's DC from the Windows API, which this build does not
-    ''' call; where the window manager owns the caption (Mono under X11) there is nothing to draw on,
-    ''' so this draws nothing and the buttons still answer clicks.
+    ''' Draws the button's icon into its slot on the window's whole-window DC, where the program
+    ''' runs on Windows. Anywhere else (Mono under X11, where the window manager owns the caption and
+    ''' there is no user32) it returns at once, and the buttons still answer clicks.
     ''' </summary>
     Public Sub JK_TitleBarButton_DrawButton(ByVal _Button As JK_Title_Button)
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT Then Exit Sub
+        Dim hDC As IntPtr = GetWindowDC(_Button._Wolajacy.Handle)
+        Using g As System.Drawing.Graphics = System.Drawing.Graphics.FromHdc(hDC)
+            g.DrawImage(_Button._Ikona, JK_TitleBarButton_Miejsce(_Button))
+        End Using
+        ReleaseDC(_Button._Wolajacy.Handle, hDC)
     End Sub
 
 End Module
