@@ -186,6 +186,8 @@ Public Module Module_JK_Tabele
                             Komunikat("Czerwone", "ICO_Uwaga", "Błąd", "Bez poprawnego ustalenia połączenia z SQL dalsza praca nie jest mozliwa!", "", "ICO_OK", "", "")
                         End If
                         _Forma_Wolajaca.Tag = False
+                        ' Under AUTOINSTALL the dialog saves and closes itself in Load, so it never returns OK.
+                        If Command() <> "AUTOINSTALL" Then Exit Function
                     End If
                 End If
             End If

@@ -127,6 +127,19 @@ Public Class Testy_SQL
     End Sub
 
     <Fact>
+    Public Sub Ustal_Connection_po_zmianie_wersji_i_rezygnacji_z_ustawien_zamyka_bez_laczenia()
+        Ustawienia(Serwer_SQL.Haslo)
+        Rejestr_Zapisz("Wersja", "0.0.0.0")
+        Using Odp As New Okna()
+            Dim Okno As New Form
+            Ustal_Connection(Okno)
+            Assert.False(Okno.Tag)
+            Assert.Equal({"Ustalenie parametrów początkowych", "Błąd|Bez poprawnego ustalenia połączenia z SQL dalsza praca nie jest mozliwa!"}, Odp.Teksty)
+        End Using
+        Assert.Equal("0.0.0.0", Rejestr_Odczytaj("Wersja"))
+    End Sub
+
+    <Fact>
     Public Sub Test_polaczenia_ze_zlym_haslem_mowi_o_bledzie_logowania()
         Using Odp As New Okna()
             Assert.False(Ustal_Connection_TEST("localhost\cdn_optima", False, Serwer_SQL.Uzytkownik, "zle", Baza, Baza, True))
