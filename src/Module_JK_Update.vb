@@ -18,7 +18,7 @@ Public Module Module_JK_Update
         Tabelka = Tabela_Select("*", pom_shema & ".JK_Nakladki", "JK_Nakladki_Nazwa='" & My.Application.Info.AssemblyName & "'", "", False)
         ' Sprawdzam.. czy przypad pobranych rekordów nie przekracza 0... jak tak.. To porównuje je z obecną wersją..
         If Tabelka.Rows.Count > 0 Then
-            If Tabelka.Rows(0).Item("JK_Nakladki_Wersja") > My.Application.Info.Version.ToString Then
+            If New Version(CStr(Tabelka.Rows(0).Item("JK_Nakladki_Wersja")).Trim) > My.Application.Info.Version Then
                 Dim Wynik As DialogResult
                 Wynik = Komunikat("Czerwone", "ICO_Uwaga", "Uwaga!", "Używasz starej wersji nakładki (" & My.Application.Info.Version.ToString & ")!||Powino się używać nakładki w wersji " & Tabelka.Rows(0).Item("JK_Nakladki_Wersja") & "||Czy chcesz pobrać aktualizację?", "Tak", "ICO_OK", "Nie", "ICO_Zamknij")
                 If Wynik = Windows.Forms.DialogResult.OK Then
@@ -172,14 +172,15 @@ Public Module Module_JK_Update
 
 
     Private Sub WebClient1_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
-        Dim _Wersja As String = My.Computer.FileSystem.ReadAllText(My.Computer.FileSystem.SpecialDirectories.Temp & "\" & My.Application.Info.AssemblyName & ".txt")
+        ' A failed download leaves no version, so the error below is shown instead of an old or missing file being read.
+        Dim _Wersja As String = If(IsNothing(e.Error), My.Computer.FileSystem.ReadAllText(My.Computer.FileSystem.SpecialDirectories.Temp & "\" & My.Application.Info.AssemblyName & ".txt"), "").Trim
         If _Tryb_Cichy = False Then
             If (_Wersja = "") Then
                 _Status.Dodaj_Opis_Jezyk("#CBłąd: Proszę sprawdzić połączenie z internetem, spróbować później lub brak aktualizacji.")
                 _Status.Label1.Text = ""
                 _Status.Button_Zamknij.Enabled = True
             Else
-                If (_Wersja > My.Application.Info.Version.ToString) Then
+                If (New Version(_Wersja) > My.Application.Info.Version) Then
                     _Status.Dodaj_Opis(JK_Jezyk_Interfejsu_Oddaj("Nowa wersja (") & _Wersja & JK_Jezyk_Interfejsu_Oddaj(") gotowa do pobrania!"))
                     _Status.Button_Zamknij.Enabled = True
                     _Status.Button_Piorun.Visible = True
@@ -192,7 +193,7 @@ Public Module Module_JK_Update
                 End If
             End If
         Else
-            If _Wersja <> "" And _Wersja > My.Application.Info.Version.ToString Then
+            If _Wersja <> "" AndAlso New Version(_Wersja) > My.Application.Info.Version Then
                 Dim Wynik As DialogResult
                 Wynik = Komunikat("Czerwone", "ICO_Uwaga", "Uwaga", "Dostępna jest now wersja (" & _Wersja & ") programu!||Pamiętaj aby zawsze używać najnowszej wersji programu.||Nową wersję możesz pobrać klikająć przycisk pobierz.", "Pobierz aktualizację", "", "", "ICO_OK")
                 If Wynik = Windows.Forms.DialogResult.OK Then
@@ -207,7 +208,8 @@ Public Module Module_JK_Update
     End Sub
 
     Private Sub WebClient3_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
-        Dim _Wersja As String = My.Computer.FileSystem.ReadAllText(My.Computer.FileSystem.SpecialDirectories.Temp & "\" & My.Application.Info.AssemblyName & ".txt")
+        ' A failed download leaves no version, so the error below is shown instead of an old or missing file being read.
+        Dim _Wersja As String = If(IsNothing(e.Error), My.Computer.FileSystem.ReadAllText(My.Computer.FileSystem.SpecialDirectories.Temp & "\" & My.Application.Info.AssemblyName & ".txt"), "").Trim
 
         If _Tryb_Cichy = False Then
             If (_Wersja = "") Then
@@ -215,7 +217,7 @@ Public Module Module_JK_Update
                 _Status.Label1.Text = ""
                 _Status.Button_Zamknij.Enabled = True
             Else
-                If (_Wersja > My.Application.Info.Version.ToString) Then
+                If (New Version(_Wersja) > My.Application.Info.Version) Then
                     _Status.Dodaj_Opis(JK_Jezyk_Interfejsu_Oddaj("Nowa wersja (") & _Wersja & JK_Jezyk_Interfejsu_Oddaj(") gotowa do pobrania!"))
                     _Status.Button_Zamknij.Enabled = True
                     _Status.Button_Piorun.Visible = True
@@ -228,7 +230,7 @@ Public Module Module_JK_Update
                 End If
             End If
         Else
-            If _Wersja <> "" And _Wersja > My.Application.Info.Version.ToString Then
+            If _Wersja <> "" AndAlso New Version(_Wersja) > My.Application.Info.Version Then
                 Dim Wynik As DialogResult
                 Wynik = Komunikat("Czerwone", "ICO_Uwaga", "Uwaga", "Dostępna jest now wersja (" & _Wersja & ") programu!||Pamiętaj aby zawsze używać najnowszej wersji programu.||Nową wersję możesz pobrać klikająć przycisk pobierz.", "Pobierz aktualizację", "", "", "ICO_OK")
                 If Wynik = Windows.Forms.DialogResult.OK Then
@@ -292,7 +294,8 @@ Public Module Module_JK_Update
             Log_Nazwa = Log_Nazwa & Format(Now, "yyyy-MM-dd_HH.mm.ss")
 
             ftpRequest = CType(System.Net.WebRequest.Create(New Uri("ftp://ftp.vendor.example/" & Log_Nazwa & ".log")), System.Net.FtpWebRequest)
-            ftpRequest.Credentials = New System.Net.NetworkCredential("<ftp-upload-user>", "<ftp-password>")
+            ' The login is a setting, its password kept through JK_Kr as Serwer_Haslo is; with none saved, no log is sent.
+            ftpRequest.Credentials = New System.Net.NetworkCredential(Rejestr_Odczytaj("FTP_Log_User"), JK_Kr(Rejestr_Odczytaj("FTP_Log_Haslo"), False))
             ftpRequest.KeepAlive = True
             ftpRequest.Timeout = 2000
             ftpRequest.Method = System.Net.WebRequestMethods.Ftp.UploadFile

@@ -59,6 +59,8 @@ End Class
 Public MustInherit Class Test_Bazowy
     Protected Shared ReadOnly Folder As String = IO.Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly().Location)
     Protected Shared ReadOnly Nazwa As String = Reflection.Assembly.GetEntryAssembly().GetName().Name
+    ' A version newer than the program's that sorts lower as text ("12.0.0.0" against "2.9.3.0").
+    Protected Shared ReadOnly Nowsza As String = (My.Application.Info.Version.Major + 10) & ".0.0.0"
 
     Protected Sub New()
         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\" & Nazwa, False)

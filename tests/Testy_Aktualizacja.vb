@@ -23,14 +23,14 @@ Public Class Testy_Aktualizacja
 
     <Fact>
     Public Sub Aktualizacja_z_folderu_oferuje_nowa_wersje_i_pobiera_ja()
-        Wersja_Na_Serwerze("99.0.0.0")
+        Wersja_Na_Serwerze(Nowsza & vbCrLf)
         IO.File.WriteAllText(Zrodlo & Nazwa & ".7z", "nowa wersja")
         IO.File.WriteAllText(Zrodlo & "Instalka_7z.exe", "rozpakowanie")
         Dim Przycisk As New Button
         JK_Update_Start(False, Przycisk)
         Dim Okno = Okno_Statusu()
         Assert.True(Czekaj(Function() Wiersze(Okno).Count = 3))
-        Assert.Equal({"Obecna wersja " & My.Application.Info.Version.ToString, "Sprawdzam dostępność aktualizacji...", "Nowa wersja (99.0.0.0) gotowa do pobrania!"}, Wiersze(Okno))
+        Assert.Equal({"Obecna wersja " & My.Application.Info.Version.ToString, "Sprawdzam dostępność aktualizacji...", "Nowa wersja (" & Nowsza & ") gotowa do pobrania!"}, Wiersze(Okno))
         Assert.True(Okno.Button_Piorun.Enabled)
         Assert.True(Przycisk.Enabled)
         Using Odp As New Okna()
@@ -76,10 +76,10 @@ Public Class Testy_Aktualizacja
             JK_Update_Start(True, Nothing)
             Czekaj(Function() False, 1)
             Assert.Empty(Odp.Teksty)
-            Wersja_Na_Serwerze("99.0.0.0")
+            Wersja_Na_Serwerze(Nowsza)
             JK_Update_Start(True, Nothing)
             Assert.True(Czekaj(Function() Odp.Teksty.Count = 1))
-            Assert.StartsWith("Uwaga|Dostępna jest now wersja (99.0.0.0) programu!", Odp.Teksty(0))
+            Assert.StartsWith("Uwaga|Dostępna jest now wersja (" & Nowsza & ") programu!", Odp.Teksty(0))
         End Using
         Assert.Empty(Application.OpenForms.OfType(Of Form_Status).Where(Function(f) f.Visible))
     End Sub

@@ -187,7 +187,7 @@ Public Class Testy_SQL
         Tabela_WykonajPolecenie("UPDATE CDN.JK_Nakladki SET JK_Nakladki_Wersja = '0.0.0.1'", False)
         Assert.True(Sprawdz_Wersje())
         Assert.Equal(My.Application.Info.Version.ToString, Tabela_WykonajPolecenie_Scalar("SELECT JK_Nakladki_Wersja FROM CDN.JK_Nakladki", False))
-        Tabela_WykonajPolecenie("UPDATE CDN.JK_Nakladki SET JK_Nakladki_Wersja = '99.0.0.0'", False)
+        Tabela_WykonajPolecenie("UPDATE CDN.JK_Nakladki SET JK_Nakladki_Wersja = '" & Nowsza & "'", False)
         Dim Ikona_Nie As Image = Nothing
         Using Odp As New Okna(DialogResult.Cancel)
             Odp.Akcja = Sub(f)
@@ -198,7 +198,7 @@ Public Class Testy_SQL
             Assert.NotNull(Ikona_Nie)
             Assert.StartsWith("Uwaga!|Używasz starej wersji nakładki (" & My.Application.Info.Version.ToString & ")!", Odp.Tekst())
         End Using
-        Assert.Equal("99.0.0.0", Tabela_WykonajPolecenie_Scalar("SELECT JK_Nakladki_Wersja FROM CDN.JK_Nakladki", False))
+        Assert.Equal(Nowsza, Tabela_WykonajPolecenie_Scalar("SELECT JK_Nakladki_Wersja FROM CDN.JK_Nakladki", False))
     End Sub
 
     <Fact>
