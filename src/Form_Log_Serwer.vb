@@ -47,10 +47,11 @@ Public Class Form_Log_Serwer
     Private Sub Button_Zapisz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Zapisz.Click
         If _Czy_Jest_SQL Then
             ' Splits "computer\instance" at the first backslash. For example,
-            ' "localhost\cdn_optima" becomes instance "cdn_optima" and computer "localhost". Load
+            ' "localhost\cdn_optima" becomes instance "cdn_optima" and computer "localhost". A name
+            ' with no backslash is the computer of a default instance, with an empty instance. Load
             ' joins the two parts back with "\".
-            Rejestr_Zapisz("Serwer_Instancja", Mid(TextBox_Serwer.Text.Trim, InStr(TextBox_Serwer.Text.Trim, "\") + 1))
-            Rejestr_Zapisz("Serwer_Komputer", Mid(TextBox_Serwer.Text.Trim, 1, InStr(TextBox_Serwer.Text.Trim, "\") - 1))
+            Rejestr_Zapisz("Serwer_Instancja", IIf(InStr(TextBox_Serwer.Text.Trim, "\") > 0, Mid(TextBox_Serwer.Text.Trim, InStr(TextBox_Serwer.Text.Trim, "\") + 1), ""))
+            Rejestr_Zapisz("Serwer_Komputer", Split(TextBox_Serwer.Text.Trim, "\")(0))
             Rejestr_Zapisz("Serwer_Baza", TextBox_Baza.Text.Trim)
             Rejestr_Zapisz("Serwer_Konfiguracja", TextBox_Baza_KNF.Text.Trim)
             Rejestr_Zapisz("Serwer_Integrated_Security", RadioButton_NT.Checked)

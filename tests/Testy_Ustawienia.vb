@@ -43,6 +43,16 @@ Public Class Testy_Ustawienia
             Assert.False(Okno.Button_Zapisz.Enabled)
         End Using
         Assert.False(_Wspolpraca_Z_Optima)
+
+        ' A server name with no backslash is a default instance: the whole name is the computer.
+        Using Okno As New Form_Log_Serwer
+            Okno.Show()
+            Okno.TextBox_Serwer.Text = "serwer"
+            Okno.Button_Zapisz.Enabled = True
+            Okno.Button_Zapisz.PerformClick()
+        End Using
+        Assert.Equal("serwer", Rejestr_Odczytaj("Serwer_Komputer"))
+        Assert.Equal("", Rejestr_Odczytaj("Serwer_Instancja"))
     End Sub
 
     <Fact>
