@@ -44,7 +44,9 @@ Public Module Module_JK_Poczta
                 Stopka_Aplikacji = Stopka_Aplikacji & " Wersja:" + _Licencja_Wersja + " " + My.Application.Info.Version.ToString.Trim + ";"
             End If
             'http://www.w3schools.com/tags/ref_urlencode.asp
-            Process.Start("mailto:" & JK_Poczta_Adres_Do.Trim & "?" & IIf(JK_Poczta_Temat.Trim <> "", "subject=" & JK_Poczta_Temat, "") & IIf(JK_Poczta_Temat.Trim <> "", "&", "") & "body=" & JK_Poczta_Tresc.Trim & Stopka.Trim & Stopka_Aplikacji.Trim)
+            ' "%", "&" and "#" in the text are percent-encoded; the JK_Poczta_CrLF line breaks stay.
+            Dim Koduj = Function(_Tekst As String) Replace(Replace(Replace(Replace(Replace(_Tekst, JK_Poczta_CrLF, vbCr), "%", "%25"), "&", "%26"), "#", "%23"), vbCr, JK_Poczta_CrLF)
+            Process.Start("mailto:" & JK_Poczta_Adres_Do.Trim & "?" & IIf(JK_Poczta_Temat.Trim <> "", "subject=" & Koduj(JK_Poczta_Temat), "") & IIf(JK_Poczta_Temat.Trim <> "", "&", "") & "body=" & Koduj(JK_Poczta_Tresc.Trim & Stopka.Trim & Stopka_Aplikacji.Trim))
         Catch ex As Exception
         End Try
 
@@ -115,10 +117,13 @@ Public Module Module_JK_Poczta
             ' The registry text is converted to a number; a non-numeric value throws and is
             ' reported below.
             Client.Port = JK_Rejestry.Rejestr_Odczytaj("SMTP_port")
-            ' Only "TAK" in any letter case gives True; any other value gives False.
-            Client.UseDefaultCredentials = IIf(JK_Rejestry.Rejestr_Odczytaj("SMTP_uwierzytelnienia_klienta").ToString.ToUpper = "TAK", True, False)
+            ' Only "TAK" in any letter case turns client authentication on, with the saved login and
+            ' password; any other value sends no credentials.
+            Client.Credentials = IIf(JK_Rejestry.Rejestr_Odczytaj("SMTP_uwierzytelnienia_klienta").ToString.ToUpper = "TAK", Credentials, Nothing)
             Client.EnableSsl = IIf(JK_Rejestry.Rejestr_Odczytaj("SMTP_SSL").ToString.ToUpper = "TAK", True, False)
             Client.Send(SmtpMail)
+            Client.Dispose()
+            SmtpMail.Dispose()
         Catch ex As Exception
             ' Send errors are shown to the user and not passed to the caller.
             Komunikat("Czerwone", "ICO_Uwaga", "Błąd", Komunikat_Podziel(ex.Message & "||" & ex.Message), "", "ICO_OK", "", "")

@@ -10,6 +10,7 @@ Public Class Testy_Poczta
                          Okno.TextBox_Port.Text = _Port
                          Okno.TextBox_Login.Text = "uzytkownik"
                          Okno.TextBox_Haslo.Text = "Haslo123"
+                         Okno.CheckBox_Uwierzytelnianie.Checked = True
                          Okno.Button_Zapisz.PerformClick()
                      End Sub
         Assert.Equal(DialogResult.OK, New Form_Poczta_SMTP_Ustawienia().ShowDialog())
