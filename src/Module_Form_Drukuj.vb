@@ -21,12 +21,13 @@ Public Module Module_Form_Drukuj
             Report_Raport.Load(My.Application.Info.DirectoryPath + "\" + _ReportSource)
 
             MyConnect = New CrystalDecisions.Shared.ConnectionInfo
-            ' With integrated security on, only that flag is set; otherwise database, user and
-            ' password come from saved settings.
+            ' Server (joined as Ustal_Connection joins it) and database come from saved settings. With
+            ' integrated security on, that flag is set; otherwise user and password come from them too.
+            MyConnect.ServerName = JK_Rejestry.Rejestr_Odczytaj("Serwer_Komputer") & "\" & JK_Rejestry.Rejestr_Odczytaj("Serwer_Instancja")
+            MyConnect.DatabaseName = JK_Rejestry.Rejestr_Odczytaj("Serwer_Baza")
             If JK_Rejestry.Rejestr_Odczytaj("Serwer_Integrated_Security") Then
                 MyConnect.IntegratedSecurity = JK_Rejestry.Rejestr_Odczytaj("Serwer_Integrated_Security")
             Else
-                MyConnect.DatabaseName = JK_Rejestry.Rejestr_Odczytaj("Serwer_Baza")
                 MyConnect.UserID = JK_Rejestry.Rejestr_Odczytaj("Serwer_User")
                 MyConnect.Password = JK_Kr(JK_Rejestry.Rejestr_Odczytaj("Serwer_Haslo"), False)
             End If

@@ -6,6 +6,7 @@ Imports System.Collections.Generic
 Namespace CrystalDecisions.Shared
 
     Public Class ConnectionInfo
+        Public Property ServerName As String
         Public Property IntegratedSecurity As Boolean
         Public Property DatabaseName As String
         Public Property UserID As String
