@@ -65,6 +65,7 @@ Public Module Form_Komunikat_Module
 
         _Komunikat.TopMost = True                       ' Na wierzch
         _Odp = _Komunikat.ShowDialog()
+        _Komunikat.Dispose()
         Return _Odp                                     ' Zwrócenie komunikatu
 
     End Function

@@ -135,6 +135,7 @@ Public Class Form_Pusta
                 If JK_TitleBarButton_Button_Click(_TitleButton_Autor, _Message) = True Then
                     Dim frm As New Form_Autor
                     frm.ShowDialog(Me)
+                    frm.Dispose()
                 ElseIf JK_TitleBarButton_Button_Click(_TitleButton_SprawdzAktualizacje, _Message) = True Then
                     JK_Update_Start(False, _TitleButton_SprawdzAktualizacje)
                 ElseIf JK_TitleBarButton_Button_Click(_TitleButton_Wyslij_Poczte, _Message) = True Then
@@ -219,7 +220,7 @@ Public Class Form_Pusta
                 ' A failure on one control is ignored, so the walk continues with its siblings.
                 Try
                     If _Formant_K.Text.Trim <> "" Then
-                        JK_Jezyk_Interfejsu_Oddaj(_Formant_K.Text)
+                        _Formant_K.Text = JK_Jezyk_Interfejsu_Oddaj(_Formant_K.Text)
                     End If
                 Catch ex As System.Exception
                 End Try
@@ -243,6 +244,7 @@ Public Class Form_Pusta
         ' The restart notice appears after the dialog closes, whatever way it was closed.
         Dim frm As New Form_Log_Serwer
         frm.ShowDialog(Me)
+        frm.Dispose()
         Komunikat("Czerwone", "ICO_Uwaga", "Uwaga", "Aby zmiany zostały wprowadzone uruchom ponownie aplikację!", "", "ICO_OK", "", "")
     End Sub
 

@@ -44,22 +44,19 @@ Public Class Form_Status
             MyCh5 = DGV_Status.Rows(Lp2).Cells("DGV_COLUMN_OPIS")
             MyCh5.Style.BackColor = Color.OrangeRed
             MyCh5.Style.ApplyStyle(MyCh5.Style)
-            ' Replace strips every "#C" in the text, not only the prefix. Text starting "#C#P"
-            ' then also passes the "#P" test below and ends up Orange, though Status_Blad stays
-            ' True.
-            Tekst = Replace(Tekst, "#C", "")
+            ' Only the marker is stripped; a "#P" after it stays in the text of this error row.
+            Tekst = Mid(Tekst, 3)
             Label1.Text = JK_Jezyk_Interfejsu_Oddaj("!!! UWAGA !!! Stwierdzono błędy!")
             Label1.Visible = True
             Me.Refresh()
             Status_Blad = True
-        End If
-        '#P - ostrzeżenie, tło wiersza Orange
-        If Mid(Tekst, 1, 2) = "#P" Then
+            '#P - ostrzeżenie, tło wiersza Orange
+        ElseIf Mid(Tekst, 1, 2) = "#P" Then
             Dim MyCh5 As DataGridViewCell
             MyCh5 = DGV_Status.Rows(Lp2).Cells("DGV_COLUMN_OPIS")
             MyCh5.Style.BackColor = Color.Orange
             MyCh5.Style.ApplyStyle(MyCh5.Style)
-            Tekst = Replace(Tekst, "#P", "")
+            Tekst = Mid(Tekst, 3)
             Me.Refresh()
         End If
 

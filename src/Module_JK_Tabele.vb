@@ -40,6 +40,7 @@ Public Module Module_JK_Tabele
             oleAdapter = New OleDbDataAdapter(_polecenie, cn)
             ds = New DataSet("dBaseTables")
             oleAdapter.Fill(ds, "MydBase")
+            cn.Close()
             Tabela_Select_DBFIV = ds.Tables("MydBase")
         Catch ex As Exception
             Komunikat("Czerwone", "ICO_Uwaga", "Błąd", Komunikat_Podziel(ex.Message & "||" & _polecenie), "", "ICO_OK", "", "")
@@ -236,6 +237,9 @@ Public Module Module_JK_Tabele
 
                 JK_UploadFile(My.Application, My.Computer, My.User)
             Catch ex As Exception
+                ' The connections of this failed attempt are closed before the next one makes new ones.
+                If Not IsNothing(Connection_Baza) Then Connection_Baza.Close()
+                If Not IsNothing(Connection_Konfiguracja) Then Connection_Konfiguracja.Close()
                 Komunikat("Czerwone", "ICO_Informacja", "Połączenie z SQL", "Połączenie z serwerem SQL NIE powiodło się.||Ustal poprawne połączenie.", "", "", "", "ICO_OK")
                 Dim ff As New Form_Log_Serwer()
                 If ff.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -298,6 +302,8 @@ Public Module Module_JK_Tabele
             Tabela_WykonajPolecenie_Konfiguracja_Command.CommandTimeout = 15
             Tabela_WykonajPolecenie_Konfiguracja_Command.CommandType = CommandType.Text
 
+            Connection_Baza.Close()
+            Connection_Konfiguracja.Close()
             Ustal_Connection_TEST = True
             If _Czy_Komunikat_OK Then
                 Komunikat("Zielone", "ICO_Informacja", "Test połączenia SQL", "Test połączenia przebiegł pomyślnie.", "", "", "", "ICO_OK")
@@ -349,7 +355,7 @@ Public Module Module_JK_Tabele
 
     Public Sub Tabela_CDN_JK_Operatorzy()
         Dim dt As DataTable = Tabela_Select("*", "sys.objects", "object_id = OBJECT_ID(N'[" & pom_shema & "].[JK_Operatorzy]') AND type in (N'U')", "", False)
-        If dt.Rows.Count = 0 Then
+        If Not IsNothing(dt) AndAlso dt.Rows.Count = 0 Then
             Dim polecenie As String = ""
             polecenie = polecenie & "CREATE TABLE [" & pom_shema & "].[JK_Operatorzy](" & " " & vbCrLf
             polecenie = polecenie & "[ID] [int] IDENTITY(1,1) NOT NULL," & " " & vbCrLf

@@ -3,20 +3,18 @@ Public Class Testy_Komunikat
 
     <Fact>
     Public Sub Komunikat_zwraca_wynik_okna_z_tekstem_i_przyciskami()
-        Dim Widoczne As Boolean
+        Dim Stan As String = ""
         Using Odp As New Okna(DialogResult.Cancel)
+            ' The dialog is disposed once it closes, so it is read while shown.
             Odp.Akcja = Sub(f)
-                            Widoczne = CType(f, Form_Komunikat).OK_Button.Visible And CType(f, Form_Komunikat).Cancel_Button.Visible
+                            Dim Okno As Form_Komunikat = f
+                            Stan = Okno.OK_Button.Text & " " & (Okno.OK_Button.Visible And Okno.Cancel_Button.Visible) & " " & (Not IsNothing(Okno.Cancel_Button.Image)) & " " & (Not IsNothing(Okno.PictureBox1.Image))
                             Odp.Zamknij(f)
                         End Sub
             Dim Wynik = Komunikat("Zielone", "ICO_Pytanie", "Pytanie", "Pierwsza|Druga", "Tak", "ICO_OK", "Nie", "ICO_Zamknij")
             Assert.Equal(DialogResult.Cancel, Wynik)
             Assert.Equal("Pytanie|Pierwsza" & vbCrLf & "Druga", Odp.Teksty.Single())
-            Dim Okno As Form_Komunikat = Odp.Pokazane.Single()
-            Assert.Equal("Tak", Okno.OK_Button.Text)
-            Assert.True(Widoczne)
-            Assert.NotNull(Okno.Cancel_Button.Image)
-            Assert.NotNull(Okno.PictureBox1.Image)
+            Assert.Equal("Tak True True True", Stan)
         End Using
     End Sub
 
