@@ -15,7 +15,7 @@ Public Class Form_Log_Serwer
     ''' The user and password fields apply only to SQL authentication, so they are enabled only
     ''' while it is selected.
     ''' </summary>
-    Private Sub RadioButton2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton_SQL.CheckedChanged
+    Private Sub RadioButton_SQL_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton_SQL.CheckedChanged
         GroupBox1.Enabled = RadioButton_SQL.Checked
     End Sub
 

@@ -34,16 +34,16 @@ Public Class Form_Status
         End If
 
         'Stworzenie nowego wiersza
-        Dim Lp2 As Integer = DGV_Status.Rows.Add
+        Dim Nr_Wiersza As Integer = DGV_Status.Rows.Add
         '
         'Pierwsze dwa znaki tekstu oznaczają status przetwarzania
         '#C - błąd, tło wiersza OrangeRed
         '
         If Mid(Tekst, 1, 2) = "#C" Then
-            Dim MyCh5 As DataGridViewCell
-            MyCh5 = DGV_Status.Rows(Lp2).Cells("DGV_COLUMN_OPIS")
-            MyCh5.Style.BackColor = Color.OrangeRed
-            MyCh5.Style.ApplyStyle(MyCh5.Style)
+            Dim Komorka As DataGridViewCell
+            Komorka = DGV_Status.Rows(Nr_Wiersza).Cells("DGV_COLUMN_OPIS")
+            Komorka.Style.BackColor = Color.OrangeRed
+            Komorka.Style.ApplyStyle(Komorka.Style)
             ' Only the marker is stripped; a "#P" after it stays in the text of this error row.
             Tekst = Mid(Tekst, 3)
             Label1.Text = JK_Jezyk_Interfejsu_Oddaj("!!! UWAGA !!! Stwierdzono błędy!")
@@ -52,16 +52,16 @@ Public Class Form_Status
             Status_Blad = True
             '#P - ostrzeżenie, tło wiersza Orange
         ElseIf Mid(Tekst, 1, 2) = "#P" Then
-            Dim MyCh5 As DataGridViewCell
-            MyCh5 = DGV_Status.Rows(Lp2).Cells("DGV_COLUMN_OPIS")
-            MyCh5.Style.BackColor = Color.Orange
-            MyCh5.Style.ApplyStyle(MyCh5.Style)
+            Dim Komorka As DataGridViewCell
+            Komorka = DGV_Status.Rows(Nr_Wiersza).Cells("DGV_COLUMN_OPIS")
+            Komorka.Style.BackColor = Color.Orange
+            Komorka.Style.ApplyStyle(Komorka.Style)
             Tekst = Mid(Tekst, 3)
             Me.Refresh()
         End If
 
-        DGV_Status.Rows(Lp2).Cells("DGV_COLUMN_OPIS").Value = Tekst
-        DGV_Status.FirstDisplayedScrollingRowIndex = Lp2
+        DGV_Status.Rows(Nr_Wiersza).Cells("DGV_COLUMN_OPIS").Value = Tekst
+        DGV_Status.FirstDisplayedScrollingRowIndex = Nr_Wiersza
         DGV_Status.Refresh()
     End Sub
     Private Sub Form_Status_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
@@ -90,10 +90,10 @@ Public Class Form_Status
         End If
     End Sub
     Private Sub CheckBox1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
-        Dim JK_Knopf As New JK_Progres
+        Dim Progres As New JK_Progres
         Dim row As DataGridViewRow
         If CheckBox1.Checked = True Then
-            JK_Progres_Pokaz(Me, JK_Knopf)
+            JK_Progres_Pokaz(Me, Progres)
             ' The grid is hidden while rows change visibility so it is not redrawn once per row.
             DGV_Status.Visible = False
             For Each row In DGV_Status.Rows
@@ -104,16 +104,16 @@ Public Class Form_Status
             Next
             DGV_Status.Visible = True
             DGV_Status.Refresh()
-            JK_Progres_Ukryj(JK_Knopf)
+            JK_Progres_Ukryj(Progres)
         Else
-            JK_Progres_Pokaz(Me, JK_Knopf)
+            JK_Progres_Pokaz(Me, Progres)
             DGV_Status.Visible = False
             For Each row In DGV_Status.Rows
                 row.Visible = True
             Next
             DGV_Status.Visible = True
             DGV_Status.Refresh()
-            JK_Progres_Ukryj(JK_Knopf)
+            JK_Progres_Ukryj(Progres)
         End If
     End Sub
     Private Sub Button_Drukuj_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Drukuj.Click
@@ -163,7 +163,7 @@ Public Class Form_Status
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
 
     End Sub
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_WyslijPoczte.Click
+    Private Sub Button_WyslijPoczte_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_WyslijPoczte.Click
         JK_Poczta_Adres_Do = "aplikacje@producent.example"
         JK_Poczta_Temat = "Log statusu z aplikacji : " & My.Application.Info.AssemblyName.Trim
         JK_Poczta_Tresc = "Treść statusu : " & JK_Poczta_CrLF & JK_Poczta_CrLF
