@@ -2,9 +2,7 @@ Public Class JK_Progres
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Dim BackgroundWorker As System.ComponentModel.BackgroundWorker
         Dim I As Integer
-        Dim _Inkrement As Integer
         I = 1
-        _Inkrement = 1
 
 
         BackgroundWorker = DirectCast(sender, System.ComponentModel.BackgroundWorker)

@@ -32,10 +32,8 @@ Public Module Module_Form_Drukuj
                 MyConnect.Password = JK_Kr(JK_Rejestry.Rejestr_Odczytaj("Serwer_Haslo"), False)
             End If
 
-            Dim Table_Ustawienia_List As Object
-            Table_Ustawienia_List = Report_Raport.Database.Tables
             ' Every table in the report signs in with the same connection.
-            For Each Table_Raport As CrystalDecisions.CrystalReports.Engine.Table In Table_Ustawienia_List
+            For Each Table_Raport As CrystalDecisions.CrystalReports.Engine.Table In Report_Raport.Database.Tables
                 Dim Table_LogOnInfo As CrystalDecisions.Shared.TableLogOnInfo = Table_Raport.LogOnInfo
                 Table_LogOnInfo.ConnectionInfo = MyConnect
                 Table_Raport.ApplyLogOnInfo(Table_LogOnInfo)

@@ -13,8 +13,7 @@ Public Module Module_JK_Jezyk_Interfejsu
 
     Public Function JK_Jezyk_Interfejsu_Oddaj(ByVal _Tekst As String) As String
         ' Returns the text unchanged; the selected language is not consulted.
-        Dim tmp = _Tekst
-        Return tmp
+        Return _Tekst
     End Function
 
     Public Sub JK_Jezyk_Interfejsu_Ustaw(ByVal _JK_Jezyk_Interfejsu As JK_Jezyk_Interfejsu_Enum)
