@@ -51,11 +51,11 @@ Public Class Form_Komunikat
 
         ' Dodaj wszelkie później inicjowanie po wywołaniu połączenia InitializeComponent.
 
-        _TitleButton_Autor._Button_Nr = 0
-        _TitleButton_SprawdzAktualizacje._Button_Nr = 0
-        _TitleButton_Wyslij_Poczte._Button_Nr = 0
-        _TitleButton_Konfiguracja._Button_Nr = 0
-        _TitleButton_Pomoc._Button_Nr = 0
+        _TitleButton_Autor._Button_Nr = _TitleButton_Enum.Off
+        _TitleButton_SprawdzAktualizacje._Button_Nr = _TitleButton_Enum.Off
+        _TitleButton_Wyslij_Poczte._Button_Nr = _TitleButton_Enum.Off
+        _TitleButton_Konfiguracja._Button_Nr = _TitleButton_Enum.Off
+        _TitleButton_Pomoc._Button_Nr = _TitleButton_Enum.Off
 
     End Sub
     ''' <summary>

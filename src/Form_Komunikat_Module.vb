@@ -88,7 +88,7 @@ Public Module Form_Komunikat_Module
             If _Zn \ 100 = _Zn / 100 Then _Napis = _Napis & "|"
         Next _Zn
 
-        _Napis = Replace(_Napis, Chr(13) & Chr(10), "|")        ' Podstawienie | w miejsce znaków końca linii
+        _Napis = Replace(_Napis, ControlChars.CrLf, "|")        ' Podstawienie | w miejsce znaków końca linii
 
         Return _Napis
 

@@ -35,8 +35,8 @@ Public Class Form_Pusta
         ' Dodanie przycisków na pasek tytułu
         _TitleButton_Autor._Wolajacy = Me
         _TitleButton_Autor._Ikona = My.Resources.ZENTEZO_IC
-        ' The _Button_Nr values 1 to 5 give each title-bar button its slot. WndProc treats 0 as
-        ' "no button", so a button left at 0 is neither drawn nor hit-tested on mouse-down.
+        ' The _Button_Nr values 1 to 5 give each title-bar button its slot. WndProc treats Off (0) as
+        ' "no button", so a button left Off is neither drawn nor hit-tested on mouse-down.
         _TitleButton_Autor._Button_Nr = 1
 
         _TitleButton_SprawdzAktualizacje._Wolajacy = Me
@@ -88,20 +88,20 @@ Public Class Form_Pusta
 
                 MyBase.WndProc(_Message)
 
-                If _TitleButton_Autor._Button_Nr <> 0 Then
+                If _TitleButton_Autor._Button_Nr <> _TitleButton_Enum.Off Then
                     JK_TitleBarButton_DrawButton(_TitleButton_Autor)
                 End If
-                If _TitleButton_SprawdzAktualizacje._Button_Nr <> 0 Then
+                If _TitleButton_SprawdzAktualizacje._Button_Nr <> _TitleButton_Enum.Off Then
                     JK_TitleBarButton_DrawButton(_TitleButton_SprawdzAktualizacje)
                 End If
-                If _TitleButton_Wyslij_Poczte._Button_Nr <> 0 Then
+                If _TitleButton_Wyslij_Poczte._Button_Nr <> _TitleButton_Enum.Off Then
                     JK_TitleBarButton_DrawButton(_TitleButton_Wyslij_Poczte)
                 End If
-                If _TitleButton_Konfiguracja._Button_Nr <> 0 Then
+                If _TitleButton_Konfiguracja._Button_Nr <> _TitleButton_Enum.Off Then
                     JK_TitleBarButton_DrawButton(_TitleButton_Konfiguracja)
                 End If
 
-                If _TitleButton_Pomoc._Button_Nr <> 0 Then
+                If _TitleButton_Pomoc._Button_Nr <> _TitleButton_Enum.Off Then
                     JK_TitleBarButton_DrawButton(_TitleButton_Pomoc)
                 End If
 
@@ -111,19 +111,19 @@ Public Class Form_Pusta
                 ' sets it to False, so the base never sees that press and does not start a move or
                 ' act on the standard caption.
                 _Skip = True
-                If _TitleButton_Autor._Button_Nr <> 0 Then
+                If _TitleButton_Autor._Button_Nr <> _TitleButton_Enum.Off Then
                     If JK_TitleBarButton_Button_Click(_TitleButton_Autor, _Message) = True Then _Skip = False
                 End If
-                If _TitleButton_SprawdzAktualizacje._Button_Nr <> 0 Then
+                If _TitleButton_SprawdzAktualizacje._Button_Nr <> _TitleButton_Enum.Off Then
                     If JK_TitleBarButton_Button_Click(_TitleButton_SprawdzAktualizacje, _Message) = True Then _Skip = False
                 End If
-                If _TitleButton_Wyslij_Poczte._Button_Nr <> 0 Then
+                If _TitleButton_Wyslij_Poczte._Button_Nr <> _TitleButton_Enum.Off Then
                     If JK_TitleBarButton_Button_Click(_TitleButton_Wyslij_Poczte, _Message) = True Then _Skip = False
                 End If
-                If _TitleButton_Konfiguracja._Button_Nr <> 0 Then
+                If _TitleButton_Konfiguracja._Button_Nr <> _TitleButton_Enum.Off Then
                     If JK_TitleBarButton_Button_Click(_TitleButton_Konfiguracja, _Message) = True Then _Skip = False
                 End If
-                If _TitleButton_Pomoc._Button_Nr <> 0 Then
+                If _TitleButton_Pomoc._Button_Nr <> _TitleButton_Enum.Off Then
                     If JK_TitleBarButton_Button_Click(_TitleButton_Pomoc, _Message) = True Then _Skip = False
                 End If
                 If _Skip = True Then MyBase.WndProc(_Message)

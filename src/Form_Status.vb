@@ -150,11 +150,11 @@ Public Class Form_Status
         ' Add any initialization after the InitializeComponent() call.
         '
         ' Usuwanie przycisków tytułowych
-        _TitleButton_Autor._Button_Nr = 0
-        _TitleButton_SprawdzAktualizacje._Button_Nr = 0
-        _TitleButton_Wyslij_Poczte._Button_Nr = 0
-        _TitleButton_Konfiguracja._Button_Nr = 0
-        _TitleButton_Pomoc._Button_Nr = 0
+        _TitleButton_Autor._Button_Nr = _TitleButton_Enum.Off
+        _TitleButton_SprawdzAktualizacje._Button_Nr = _TitleButton_Enum.Off
+        _TitleButton_Wyslij_Poczte._Button_Nr = _TitleButton_Enum.Off
+        _TitleButton_Konfiguracja._Button_Nr = _TitleButton_Enum.Off
+        _TitleButton_Pomoc._Button_Nr = _TitleButton_Enum.Off
     End Sub
     Private Sub Form_Status_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
 

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' A button drawn on a form's caption, left of the caption's own buttons. _Button_Nr is its slot
-''' (1 to 5, counted leftwards); 0 means no button.
+''' (1 to 5, counted leftwards); _TitleButton_Enum.Off (0) means no button.
 ''' </summary>
 Public Structure JK_Title_Button
     Public _Wolajacy As System.Windows.Forms.Form
@@ -31,7 +31,7 @@ Public Module Module_JK_Title_Button
     ''' coordinates in LParam) lies in its slot.
     ''' </summary>
     Public Function JK_TitleBarButton_Button_Click(ByVal _Button As JK_Title_Button, ByVal _Message As System.Windows.Forms.Message) As Boolean
-        If _Button._Button_Nr = 0 Then Return False
+        If _Button._Button_Nr = _TitleButton_Enum.Off Then Return False
         Dim Punkt As New System.Drawing.Point(_Message.LParam.ToInt32)
         Punkt.Offset(-_Button._Wolajacy.Left, -_Button._Wolajacy.Top)
         Return JK_TitleBarButton_Miejsce(_Button).Contains(Punkt)
