@@ -13,7 +13,7 @@ Public Class Form_Autor
 
         ' The print button shows only when Licencja.rpt sits in the application folder, the same
         ' file name that Button_Drukuj_Click passes to Drukuj_Raport.
-        Me.Button_Drukuj.Visible = FileIO.FileSystem.FileExists((My.Application.Info.DirectoryPath & "\" & "Licencja.rpt"))
+        Me.Button_Drukuj.Visible = FileIO.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\Licencja.rpt")
 
         ' Must run before the labels below, which read the _Licencja_ values after this call.
         JK_Licencja(_Wspolpraca_Z_Optima) ' Ustalenie licencji

@@ -120,7 +120,7 @@ Public Module Module_JK_Poczta
             ' Only "TAK" in any letter case turns client authentication on, with the saved login and
             ' password; any other value sends no credentials.
             Client.Credentials = IIf(JK_Rejestry.Rejestr_Odczytaj("SMTP_uwierzytelnienia_klienta").ToString.ToUpper = "TAK", Credentials, Nothing)
-            Client.EnableSsl = IIf(JK_Rejestry.Rejestr_Odczytaj("SMTP_SSL").ToString.ToUpper = "TAK", True, False)
+            Client.EnableSsl = JK_Rejestry.Rejestr_Odczytaj("SMTP_SSL").ToString.ToUpper = "TAK"
             Client.Send(SmtpMail)
             Client.Dispose()
             SmtpMail.Dispose()
