@@ -294,8 +294,7 @@ Public Module Module_JK_Update
             Log_Nazwa = Log_Nazwa & Format(Now, "yyyy-MM-dd_HH.mm.ss")
 
             ftpRequest = CType(System.Net.WebRequest.Create(New Uri("ftp://ftp.vendor.example/" & Log_Nazwa & ".log")), System.Net.FtpWebRequest)
-            ' The login is a setting, its password kept through JK_Kr as Serwer_Haslo is; with none saved, no log is sent.
-            ftpRequest.Credentials = New System.Net.NetworkCredential(Rejestr_Odczytaj("FTP_Log_User"), JK_Kr(Rejestr_Odczytaj("FTP_Log_Haslo"), False))
+            ftpRequest.Credentials = New System.Net.NetworkCredential("<ftp-upload-user>", "<ftp-password>")
             ftpRequest.KeepAlive = True
             ftpRequest.Timeout = 2000
             ftpRequest.Method = System.Net.WebRequestMethods.Ftp.UploadFile

@@ -85,6 +85,19 @@ Public Class Testy_Aktualizacja
     End Sub
 
     <Fact>
+    Public Sub Wysylka_logu_uzycia_zapisuje_wiersz_na_serwerze_FTP()
+        _Czy_Jest_SQL = False
+        Rejestr_Zapisz("NIP", "123-456-78-90")
+        Rejestr_Zapisz("Nazwa", "Firma")
+        Dim Serwer As New Serwer_FTP("ftp://ftp.vendor.example/")
+        JK_UploadFile(My.Application, My.Computer, My.User)
+        Assert.True(Serwer.Koniec.WaitOne(5000))
+        Assert.Equal("<ftp-upload-user>", Serwer.Login)
+        Assert.Matches("^/?" & Nazwa & "_" & My.Application.Info.Version.ToString & "_[-0-9_.]+\.log$", Serwer.Plik)
+        Assert.Matches("^" & Text.RegularExpressions.Regex.Escape(Nazwa & ";" & My.Application.Info.Version.ToString & ";" & My.Computer.Name & ";" & My.Computer.Info.OSFullName & ";" & My.User.Name & ";") & "\d{4}-\d\d-\d\d \d\d:\d\d:\d\d;123-456-78-90;Firma;$", Serwer.Tresc)
+    End Sub
+
+    <Fact>
     Public Sub Wysylka_logu_uzycia_bez_serwera_FTP_nie_przerywa_pracy()
         _Czy_Jest_SQL = False
         Using Odp As New Okna()
