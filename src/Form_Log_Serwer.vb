@@ -50,8 +50,9 @@ Public Class Form_Log_Serwer
             ' "localhost\cdn_optima" becomes instance "cdn_optima" and computer "localhost". A name
             ' with no backslash is the computer of a default instance, with an empty instance. Load
             ' joins the two parts back with "\".
-            Rejestr_Zapisz("Serwer_Instancja", IIf(InStr(TextBox_Serwer.Text.Trim, "\") > 0, Mid(TextBox_Serwer.Text.Trim, InStr(TextBox_Serwer.Text.Trim, "\") + 1), ""))
-            Rejestr_Zapisz("Serwer_Komputer", Split(TextBox_Serwer.Text.Trim, "\")(0))
+            Dim Serwer() As String = Split(TextBox_Serwer.Text.Trim, "\", 2)
+            Rejestr_Zapisz("Serwer_Instancja", If(Serwer.Length > 1, Serwer(1), ""))
+            Rejestr_Zapisz("Serwer_Komputer", Serwer(0))
             Rejestr_Zapisz("Serwer_Baza", TextBox_Baza.Text.Trim)
             Rejestr_Zapisz("Serwer_Konfiguracja", TextBox_Baza_KNF.Text.Trim)
             Rejestr_Zapisz("Serwer_Integrated_Security", RadioButton_NT.Checked)
